@@ -10,6 +10,7 @@ Namespace ASP
     <System.Runtime.CompilerServices.CompilerGlobalScope>
     Public Class admin_securitygroups_viewmembers_aspx
         Inherits Global.admin_securitygroups_viewmembers
+        Implements System.Web.SessionState.IRequiresSessionState
 
         Private Shared __initialized As Boolean
         Private Shared __stringResource As Object
@@ -90,9 +91,9 @@ Namespace ASP
         End Function
 
         Private Sub __Render__control7(__w As HtmlTextWriter, parameterContainer As Control)
-            Me.WriteUTF8ResourceString(__w, 0, 349, True)
+            Me.WriteUTF8ResourceString(__w, 0, 572, True)
             __w.Write(Telerik.Web.SkinRegistrar.GetWebResourceUrl(Me.Page, GetType(RadGrid), "Telerik.Web.UI.Skins.Metro.Common.radActionsSprite.png"))
-            Me.WriteUTF8ResourceString(__w, 349, 440, True)
+            Me.WriteUTF8ResourceString(__w, 572, 35, True)
         End Sub
 
         <DebuggerNonUserCode>
