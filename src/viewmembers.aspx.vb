@@ -60,10 +60,10 @@ Partial Class admin_securitygroups_viewmembers
         Dim menuText As String = e.Item.Text
 
         If menuText = "Delete" Then
-            SecurityGroup.RemoveUserFromSecurityGroup(Session("SecurityGroupID"), Session("SecurityGroupName"), parms(1) & " " & parms(2), parms(0))
-            ' This runs after the removal, so the query joins the remaining members only; if the
-            ' removed user was the last member, no list is found and no reset is recommended.
+            ' This runs before the removal, so the query still joins the removed user; if that user
+            ' is the last member, the group's lists are found and resets are still recommended.
             SendPasswordResetReminder(Session("SecurityGroupID"))
+            SecurityGroup.RemoveUserFromSecurityGroup(Session("SecurityGroupID"), Session("SecurityGroupName"), parms(1) & " " & parms(2), parms(0))
             RadGrid1.Rebind()
         End If
 
@@ -144,6 +144,15 @@ Partial Class admin_securitygroups_viewmembers
 
         Dim script As String = "displayPopupMessage('Grid Settings Successfully Saved.');"
         ScriptManager.RegisterStartupScript(Me, Me.GetType(), "runJavaScript", script.ToString, True)
+    End Sub
+
+
+    Protected Sub RadGrid1_ItemDataBound(ByVal sender As Object, ByVal e As Telerik.Web.UI.GridItemEventArgs) Handles RadGrid1.ItemDataBound
+        ' The Delete item carries the row's data keys, which RadMenu1_ItemClick splits on "¿".
+        If TypeOf e.Item Is GridDataItem Then
+            Dim item As GridDataItem = e.Item
+            CType(item.FindControl("RadMenu1"), RadMenu).Items(0).Items(0).Value = item.GetDataKeyValue("UserID") & "¿" & item.GetDataKeyValue("FirstName") & "¿" & item.GetDataKeyValue("Surname")
+        End If
     End Sub
 
 
