@@ -17,6 +17,12 @@ Namespace Telerik.Web.UI
         Public Property Skin As String
         Public Property OnClientSelectedIndexChanging As String
 
+        ' Mono's DropDownList marks a disabled list with a class alone, and the browser would still change it.
+        Protected Overrides Sub AddAttributesToRender(writer As HtmlTextWriter)
+            If Not IsEnabled Then writer.AddAttribute(HtmlTextWriterAttribute.Disabled, "disabled")
+            MyBase.AddAttributesToRender(writer)
+        End Sub
+
         Protected Overrides Sub OnSelectedIndexChanged(e As EventArgs)
             RaiseEvent SelectedIndexChanged(Me, New RadComboBoxSelectedIndexChangedEventArgs())
         End Sub
