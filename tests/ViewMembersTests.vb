@@ -11,11 +11,16 @@ Public Class ViewMembersTests
         Return scenario
     End Function
 
-    <Fact>
-    Public Sub ViewMembers_ListsEachMemberAndTheEncodedGroupName()
-        Dim scenario As New Scenario()
+    Private Shared Function AnnAndBob(Optional adminEmail As String = "@example.com") As Scenario
+        Dim scenario As New Scenario(adminEmail)
         scenario.AddMember("ann", "Ann", "Lee", "ann@example.com")
         scenario.AddMember("bob", "Bob", "Ray")
+        Return scenario
+    End Function
+
+    <Fact>
+    Public Sub ViewMembers_ListsEachMemberAndTheEncodedGroupName()
+        Dim scenario As Scenario = AnnAndBob()
         Dim browser As New Browser()
         browser.Open($"/signin.aspx?UserID={scenario.Admin}&SecurityGroupID={scenario.GroupID}&SecurityGroupName=%3Cb%3EOps%3C%2Fb%3E")
         Dim page As String = browser.Open()
@@ -78,9 +83,7 @@ Public Class ViewMembersTests
 
     <Fact>
     Public Sub RemoveMember_DeletesTheRowRecordsItAndRecommendsResetsForEachList()
-        Dim scenario As New Scenario()
-        scenario.AddMember("ann", "Ann", "Lee", "ann@example.com")
-        scenario.AddMember("bob", "Bob", "Ray")
+        Dim scenario As Scenario = AnnAndBob()
         scenario.AddPasswordList("Servers")
         scenario.AddPasswordList("Routers")
         Dim browser As Browser = scenario.SignIn()
@@ -107,9 +110,7 @@ Public Class ViewMembersTests
 
     <Fact>
     Public Sub RemoveMember_WithAFailedReminderLogsItAndStillRebinds()
-        Dim scenario As New Scenario(adminEmail:="")
-        scenario.AddMember("ann", "Ann", "Lee")
-        scenario.AddMember("bob", "Bob", "Ray")
+        Dim scenario As Scenario = AnnAndBob(adminEmail:="")
         scenario.AddPasswordList("Servers")
         Dim browser As Browser = scenario.SignIn()
         browser.Delete(scenario.Tag & "bob")
