@@ -75,11 +75,14 @@ Partial Class admin_securitygroups_viewmembers
         Dim sSQL As String = ""
         Dim sAction As String = ""
         Dim iRecordsAffected As Integer = 0
+        Dim MyConn As OleDbConnection = Nothing
+        Dim MyCommand As OleDbCommand = Nothing
+        Dim MyReader As OleDbDataReader = Nothing
 
         Try
 
-            Dim MyConn As OleDbConnection = New OleDbConnection("Provider=SQLNCLI11;" & ConfigurationManager.ConnectionStrings("PasswordstateConnectionString").ConnectionString)
-            Dim MyCommand As OleDbCommand = New OleDbCommand(sSQL, MyConn)
+            MyConn = New OleDbConnection("Provider=SQLNCLI11;" & ConfigurationManager.ConnectionStrings("PasswordstateConnectionString").ConnectionString)
+            MyCommand = New OleDbCommand(sSQL, MyConn)
             MyConn.Open()
 
             'Initialize SQL Statement
@@ -90,16 +93,12 @@ Partial Class admin_securitygroups_viewmembers
             sSQL = sSQL + "WHERE (SecurityGroupsMembership.SecurityGroupID = ?) "
             MyCommand = New OleDbCommand(sSQL, MyConn)
             MyCommand.Parameters.AddWithValue("SecurityGroupID", SecurityGroupID)
-            Dim MyReader As OleDbDataReader = MyCommand.ExecuteReader()
+            MyReader = MyCommand.ExecuteReader()
             If MyReader.HasRows Then
                 While MyReader.Read()
                     Email.RecommendPasswordReset(CType(MyReader.Item("PasswordListID"), String), "", CType(MyReader.Item("PasswordList"), String), "", "")
                 End While
             End If
-
-            MyReader.Dispose()
-            MyCommand.Dispose()
-            MyConn.Dispose()
 
         Catch ex As Exception
             If ex.Message = "RedirectException" Then
@@ -111,6 +110,10 @@ Partial Class admin_securitygroups_viewmembers
                 HttpContext.Current.Session.Item("stacktrace") = ex.StackTrace.ToString()
                 Common.AddDebugInfoData("General Error", "Error Code = " + ex.Message.ToString() + ", StackTrace = " + ex.StackTrace.ToString(), "Error")
             End If
+        Finally
+            If MyReader IsNot Nothing Then MyReader.Dispose()
+            If MyCommand IsNot Nothing Then MyCommand.Dispose()
+            If MyConn IsNot Nothing Then MyConn.Dispose()
         End Try
 
     End Sub

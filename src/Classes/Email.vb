@@ -21,18 +21,18 @@ Namespace Passwordstate
             MyCommand.Dispose()
             MyConn.Dispose()
 
-            Dim Message As New MailMessage()
-            Message.To.Add(EmailAddress)
-            Message.Subject = "Password Reset Recommended - " & PasswordList
-            Message.Body = "The membership of a Security Group with access to the password list '" & PasswordList & "' (ID " & PasswordListID & ") has changed. It is recommended that you reset the passwords in this list."
-            ' Mono's SmtpClient takes only the network settings from mailSettings: the delivery method and the
-            ' pickup folder, which may be relative to the site, are handed on here.
-            Dim Settings As SmtpSection = ConfigurationManager.GetSection("system.net/mailSettings/smtp")
-            Dim Client As New SmtpClient()
-            Client.DeliveryMethod = Settings.DeliveryMethod
-            Client.PickupDirectoryLocation = Path.Combine(HttpRuntime.AppDomainAppPath, Settings.SpecifiedPickupDirectory.PickupDirectoryLocation)
-            Client.Send(Message)
-            Message.Dispose()
+            Using Message As New MailMessage()
+                Message.To.Add(EmailAddress)
+                Message.Subject = "Password Reset Recommended - " & PasswordList
+                Message.Body = "The membership of a Security Group with access to the password list '" & PasswordList & "' (ID " & PasswordListID & ") has changed. It is recommended that you reset the passwords in this list."
+                ' Mono's SmtpClient takes only the network settings from mailSettings: the delivery method and the
+                ' pickup folder, which may be relative to the site, are handed on here.
+                Dim Settings As SmtpSection = ConfigurationManager.GetSection("system.net/mailSettings/smtp")
+                Dim Client As New SmtpClient()
+                Client.DeliveryMethod = Settings.DeliveryMethod
+                Client.PickupDirectoryLocation = Path.Combine(HttpRuntime.AppDomainAppPath, Settings.SpecifiedPickupDirectory.PickupDirectoryLocation)
+                Client.Send(Message)
+            End Using
         End Sub
 
     End Class
