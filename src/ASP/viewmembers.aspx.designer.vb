@@ -435,8 +435,8 @@ Namespace ASP
         Public Sub __DataBind__control37(sender As Object, e As EventArgs)
             Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
             Dim container As GridItem = CType(target.BindingContainer, GridItem)
-            target.SetDataBoundString(0, Convert.ToString(IIf(CBool(HttpUtility.HtmlEncode(DataBinder.Eval(container.DataItem, "FirstName").ToString() = "")), "&nbsp;", HttpUtility.HtmlEncode(Me.Eval("FirstName").ToString())), CultureInfo.CurrentCulture))
-            target.SetDataBoundString(1, Convert.ToString(IIf(CBool(HttpUtility.HtmlEncode(DataBinder.Eval(container.DataItem, "Surname").ToString() = "")), "&nbsp;", HttpUtility.HtmlEncode(Me.Eval("Surname").ToString())), CultureInfo.CurrentCulture))
+            target.SetDataBoundString(0, Convert.ToString(IIf(HttpUtility.HtmlEncode(DataBinder.Eval(container.DataItem, "FirstName").ToString() = ""), "&nbsp;", HttpUtility.HtmlEncode(Me.Eval("FirstName").ToString())), CultureInfo.CurrentCulture))
+            target.SetDataBoundString(1, Convert.ToString(IIf(HttpUtility.HtmlEncode(DataBinder.Eval(container.DataItem, "Surname").ToString() = ""), "&nbsp;", HttpUtility.HtmlEncode(Me.Eval("Surname").ToString())), CultureInfo.CurrentCulture))
         End Sub
 
         <DebuggerNonUserCode>
