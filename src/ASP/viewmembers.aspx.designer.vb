@@ -39,8 +39,7 @@ Namespace ASP
 
         <DebuggerNonUserCode>
         Private Function __BuildControl__control2() As LiteralControl
-            Dim literalControl As New LiteralControl(vbCrLf & vbCrLf & "<!DOCTYPE html>" & vbCrLf & vbCrLf & "<html xmlns=""http://www.w3.org/1999/xhtml"">" & vbCrLf)
-            Return literalControl
+            Return New LiteralControl(vbCrLf & vbCrLf & "<!DOCTYPE html>" & vbCrLf & vbCrLf & "<html xmlns=""http://www.w3.org/1999/xhtml"">" & vbCrLf)
         End Function
 
         <DebuggerNonUserCode>
@@ -63,16 +62,14 @@ Namespace ASP
 
         <DebuggerNonUserCode>
         Private Function __BuildControl__control5() As LiteralControl
-            Dim literalControl As New LiteralControl(vbCrLf &
+            Return New LiteralControl(vbCrLf &
                 "<script type=""text/javascript"" src=""/App_JScript/jquery-3.3.1.min.js""></script>" & vbCrLf &
                 "<script type=""text/javascript"" src=""/App_JScript/cs_library-8397.min.js""></script>" & vbCrLf)
-            Return literalControl
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControl__control6() As HtmlTitle
-            Dim title As New HtmlTitle()
-            Return title
+            Return New HtmlTitle()
         End Function
 
         <DebuggerNonUserCode>
@@ -98,7 +95,7 @@ Namespace ASP
 
         <DebuggerNonUserCode>
         Private Function __BuildControl__control8() As LiteralControl
-            Dim literalControl As New LiteralControl(vbCrLf &
+            Return New LiteralControl(vbCrLf &
                 "<script type=""text/javascript"">" & vbCrLf & vbCrLf &
                 "    function onGridMenuClicked(sender, eventArgs) {" & vbCrLf &
                 "        var item = eventArgs.get_item();" & vbCrLf & vbCrLf &
@@ -111,7 +108,6 @@ Namespace ASP
                 "        }" & vbCrLf &
                 "    }" & vbCrLf &
                 "</script>" & vbCrLf)
-            Return literalControl
         End Function
 
         <DebuggerNonUserCode>
@@ -119,9 +115,8 @@ Namespace ASP
             Dim codeBlock As New RadCodeBlock()
             Me.RadCodeBlock1 = codeBlock
             codeBlock.ID = "RadCodeBlock1"
-            Dim scriptLiteral As LiteralControl = Me.__BuildControl__control8()
             Dim parser As IParserAccessor = codeBlock
-            parser.AddParsedSubObject(scriptLiteral)
+            parser.AddParsedSubObject(Me.__BuildControl__control8())
             Return codeBlock
         End Function
 
@@ -143,14 +138,12 @@ Namespace ASP
 
         <DebuggerNonUserCode>
         Private Function __BuildControl__control9() As LiteralControl
-            Dim literalControl As New LiteralControl(vbCrLf & "<body>" & vbCrLf & "    ")
-            Return literalControl
+            Return New LiteralControl(vbCrLf & "<body>" & vbCrLf & "    ")
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControl__control10() As LiteralControl
-            Dim literalControl As New LiteralControl(vbCrLf & "    ")
-            Return literalControl
+            Return New LiteralControl(vbCrLf & "    ")
         End Function
 
         <DebuggerNonUserCode>
@@ -164,8 +157,7 @@ Namespace ASP
 
         <DebuggerNonUserCode>
         Private Function __BuildControl__control11() As LiteralControl
-            Dim literalControl As New LiteralControl(vbCrLf & "    ")
-            Return literalControl
+            Return New LiteralControl(vbCrLf & "    ")
         End Function
 
         <DebuggerNonUserCode>
@@ -177,8 +169,7 @@ Namespace ASP
 
         <DebuggerNonUserCode>
         Private Sub __BuildControl__control14(__ctrl As AjaxUpdatedControlsCollection)
-            Dim updatedControl As AjaxUpdatedControl = Me.__BuildControl__control15()
-            __ctrl.Add(updatedControl)
+            __ctrl.Add(Me.__BuildControl__control15())
         End Sub
 
         <DebuggerNonUserCode>
@@ -191,8 +182,7 @@ Namespace ASP
 
         <DebuggerNonUserCode>
         Private Sub __BuildControl__control12(__ctrl As AjaxSettingsCollection)
-            Dim setting As AjaxSetting = Me.__BuildControl__control13()
-            __ctrl.Add(setting)
+            __ctrl.Add(Me.__BuildControl__control13())
         End Sub
 
         <DebuggerNonUserCode>
@@ -208,17 +198,15 @@ Namespace ASP
 
         <DebuggerNonUserCode>
         Private Function __BuildControl__control16() As LiteralControl
-            Dim literalControl As New LiteralControl(vbCrLf & vbCrLf & "<div id=""outerPageContainer"" class=""outerPageContainer"">" & vbCrLf & "        ")
-            Return literalControl
+            Return New LiteralControl(vbCrLf & vbCrLf & "<div id=""outerPageContainer"" class=""outerPageContainer"">" & vbCrLf & "        ")
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControl__control17() As LiteralControl
-            Dim literalControl As New LiteralControl(vbCrLf &
+            Return New LiteralControl(vbCrLf &
                 "        <div id=""innerPageContainer"" class=""innerPageContainer"" style=""overflow: visible;"">" & vbCrLf &
                 "            <div id=""paddingContainer"" class=""paddingContainer"">" & vbCrLf &
                 "         <div class=""title"">")
-            Return literalControl
         End Function
 
         <DebuggerNonUserCode>
@@ -234,10 +222,9 @@ Namespace ASP
 
         <DebuggerNonUserCode>
         Private Function __BuildControl__control18() As LiteralControl
-            Dim literalControl As New LiteralControl("&nbsp;View Local Security Group Members</div> " & vbCrLf &
+            Return New LiteralControl("&nbsp;View Local Security Group Members</div> " & vbCrLf &
                 "    <div class=""line"" style=""width: 330px;""></div> " & vbCrLf &
                 "    ")
-            Return literalControl
         End Function
 
         <DebuggerNonUserCode>
@@ -257,14 +244,13 @@ Namespace ASP
 
         <DebuggerNonUserCode>
         Private Function __BuildControl__control19() As LiteralControl
-            Dim literalControl As New LiteralControl(vbCrLf &
+            Return New LiteralControl(vbCrLf &
                 "    " & vbCrLf &
                 "    <br /><br /><br />" & vbCrLf &
                 "    " & vbCrLf &
                 "    <table cellpadding=""0"" cellspacing=""0"" width=""100%;"">" & vbCrLf &
                 "    <tr>" & vbCrLf &
                 "    <td><h3 class=""passwordList"" style=""padding-bottom: 2px;"">")
-            Return literalControl
         End Function
 
         <DebuggerNonUserCode>
@@ -279,10 +265,9 @@ Namespace ASP
 
         <DebuggerNonUserCode>
         Private Function __BuildControl__control20() As LiteralControl
-            Dim literalControl As New LiteralControl("</h3></td>" & vbCrLf &
+            Return New LiteralControl("</h3></td>" & vbCrLf &
                 "    <td style=""text-align:right; padding-top: 9px;"">" & vbCrLf &
                 "        ")
-            Return literalControl
         End Function
 
         <DebuggerNonUserCode>
@@ -300,13 +285,12 @@ Namespace ASP
 
         <DebuggerNonUserCode>
         Private Function __BuildControl__control21() As LiteralControl
-            Dim literalControl As New LiteralControl(" User Account" & vbCrLf &
+            Return New LiteralControl(" User Account" & vbCrLf &
                 "    </td>" & vbCrLf &
                 "    </tr>" & vbCrLf &
                 "    </table>" & vbCrLf &
                 "    " & vbCrLf &
                 "     ")
-            Return literalControl
         End Function
 
         <DebuggerNonUserCode>
@@ -329,8 +313,7 @@ Namespace ASP
 
         <DebuggerNonUserCode>
         Private Sub __BuildControl__control30(__ctrl As RadMenuItemCollection)
-            Dim menuItem As RadMenuItem = Me.__BuildControl__control31()
-            __ctrl.Add(menuItem)
+            __ctrl.Add(Me.__BuildControl__control31())
         End Sub
 
         <DebuggerNonUserCode>
@@ -350,8 +333,7 @@ Namespace ASP
 
         <DebuggerNonUserCode>
         Private Sub __BuildControl__control28(__ctrl As RadMenuItemCollection)
-            Dim menuItem As RadMenuItem = Me.__BuildControl__control29()
-            __ctrl.Add(menuItem)
+            __ctrl.Add(Me.__BuildControl__control29())
         End Sub
 
         <DebuggerNonUserCode>
@@ -628,14 +610,12 @@ Namespace ASP
 
         <DebuggerNonUserCode>
         Private Function __BuildControl__control52() As LiteralControl
-            Dim literalControl As New LiteralControl(vbCrLf & vbCrLf & "    <div style=""margin-top: 8px;"">" & vbCrLf & "    ")
-            Return literalControl
+            Return New LiteralControl(vbCrLf & vbCrLf & "    <div style=""margin-top: 8px;"">" & vbCrLf & "    ")
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControl__control53() As LiteralControl
-            Dim literalControl As New LiteralControl("Return to Security Groups")
-            Return literalControl
+            Return New LiteralControl("Return to Security Groups")
         End Function
 
         <DebuggerNonUserCode>
@@ -647,22 +627,19 @@ Namespace ASP
             button.CssClass = "stLink"
             button.CausesValidation = False
             button.ToolTip = "Return to the list of Security Groups"
-            Dim caption As LiteralControl = Me.__BuildControl__control53()
             Dim parser As IParserAccessor = button
-            parser.AddParsedSubObject(caption)
+            parser.AddParsedSubObject(Me.__BuildControl__control53())
             Return button
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControl__control54() As LiteralControl
-            Dim literalControl As New LiteralControl("&nbsp;|&nbsp;" & vbCrLf & "    ")
-            Return literalControl
+            Return New LiteralControl("&nbsp;|&nbsp;" & vbCrLf & "    ")
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControl__control55() As LiteralControl
-            Dim literalControl As New LiteralControl("Add Members")
-            Return literalControl
+            Return New LiteralControl("Add Members")
         End Function
 
         <DebuggerNonUserCode>
@@ -674,22 +651,19 @@ Namespace ASP
             button.CssClass = "stLink"
             button.CausesValidation = False
             button.ToolTip = "Add new members to the Local Security Group"
-            Dim caption As LiteralControl = Me.__BuildControl__control55()
             Dim parser As IParserAccessor = button
-            parser.AddParsedSubObject(caption)
+            parser.AddParsedSubObject(Me.__BuildControl__control55())
             Return button
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControl__control56() As LiteralControl
-            Dim literalControl As New LiteralControl("&nbsp;|&nbsp;" & vbCrLf & "    ")
-            Return literalControl
+            Return New LiteralControl("&nbsp;|&nbsp;" & vbCrLf & "    ")
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControl__control57() As LiteralControl
-            Dim literalControl As New LiteralControl(vbCrLf & "        ")
-            Return literalControl
+            Return New LiteralControl(vbCrLf & "        ")
         End Function
 
         <DebuggerNonUserCode>
@@ -799,8 +773,7 @@ Namespace ASP
 
         <DebuggerNonUserCode>
         Private Function __BuildControl__control67() As LiteralControl
-            Dim literalControl As New LiteralControl(vbCrLf & "    ")
-            Return literalControl
+            Return New LiteralControl(vbCrLf & "    ")
         End Function
 
         <DebuggerNonUserCode>
@@ -818,13 +791,12 @@ Namespace ASP
 
         <DebuggerNonUserCode>
         Private Function __BuildControl__control68() As LiteralControl
-            Dim literalControl As New LiteralControl(vbCrLf &
+            Return New LiteralControl(vbCrLf &
                 " " & vbCrLf &
                 "    </div>" & vbCrLf &
                 "</div>" & vbCrLf &
                 "            </div>" & vbCrLf &
                 "        ")
-            Return literalControl
         End Function
 
         <DebuggerNonUserCode>
@@ -859,12 +831,11 @@ Namespace ASP
 
         <DebuggerNonUserCode>
         Private Function __BuildControl__control69() As LiteralControl
-            Dim literalControl As New LiteralControl(vbCrLf &
+            Return New LiteralControl(vbCrLf &
                 "        <!-- popupmessage is used to display a message from the bottom of the screen informing the user of certain progress to their actions -->" & vbCrLf &
                 "        " & vbCrLf &
                 "    </div>" & vbCrLf &
                 "    ")
-            Return literalControl
         End Function
 
         <DebuggerNonUserCode>
@@ -885,8 +856,7 @@ Namespace ASP
 
         <DebuggerNonUserCode>
         Private Function __BuildControl__control70() As LiteralControl
-            Dim literalControl As New LiteralControl(vbCrLf & "</body>" & vbCrLf & "</html>")
-            Return literalControl
+            Return New LiteralControl(vbCrLf & "</body>" & vbCrLf & "</html>")
         End Function
 
         <DebuggerNonUserCode>
